@@ -1,0 +1,17 @@
+Option Explicit On
+
+
+Imports System.Windows.Forms
+
+
+Imports System.Security.Permissions
+
+
+
+Public Enum EditMode
+    ''' <summary>
+    ''' Zero, so an unset EditMode value means raw markup editing.
+    ''' </summary>
+    emRawHTML = 0
+    emHTMLDesign = 1
+End Enum
