@@ -3,12 +3,11 @@ Public Class WYSIWYGEditorTests
     ''' <summary>
     ''' Puts the editor on a shown form, so that its design editor gets a handle and reports InitComplete.
     ''' </summary>
-    Private Shared Function Host(ByVal editor As WYSIWYGEditor.WYSIWYGEditor) As Form
+    Private Shared Sub Host(ByVal editor As WYSIWYGEditor.WYSIWYGEditor)
         Dim form As New Form
         form.Controls.Add(editor)
         form.Show()
-        Return form
-    End Function
+    End Sub
 
     Private Shared Function Hosted(ByVal html As String) As WYSIWYGEditor.WYSIWYGEditor
         Dim editor As New WYSIWYGEditor.WYSIWYGEditor
