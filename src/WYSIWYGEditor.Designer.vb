@@ -22,7 +22,7 @@ Partial Class WYSIWYGEditor
     'Do not modify it using the code editor.
     <System.Diagnostics.DebuggerStepThrough()> _
     Private Sub InitializeComponent()
-        Dim ComponentResourceManager As System.ComponentModel.ComponentResourceManager = New System.ComponentModel.ComponentResourceManager(GetType(WYSIWYGEditor))
+        Dim resources As System.ComponentModel.ComponentResourceManager = New System.ComponentModel.ComponentResourceManager(GetType(WYSIWYGEditor))
         Me.ToolStrip1 = New System.Windows.Forms.ToolStrip
         Me.cmdCopy = New System.Windows.Forms.ToolStripButton
         Me.cmdCut = New System.Windows.Forms.ToolStripButton
@@ -60,7 +60,7 @@ Partial Class WYSIWYGEditor
         'cmdCopy
         '
         Me.cmdCopy.DisplayStyle = System.Windows.Forms.ToolStripItemDisplayStyle.Image
-        Me.cmdCopy.Image = CType(ComponentResourceManager.GetObject("cmdCopy.Image"), System.Drawing.Image)
+        Me.cmdCopy.Image = CType(resources.GetObject("cmdCopy.Image"), System.Drawing.Image)
         Me.cmdCopy.ImageTransparentColor = System.Drawing.Color.Silver
         Me.cmdCopy.Name = "cmdCopy"
         Me.cmdCopy.Size = New System.Drawing.Size(23, 22)
@@ -70,7 +70,7 @@ Partial Class WYSIWYGEditor
         'cmdCut
         '
         Me.cmdCut.DisplayStyle = System.Windows.Forms.ToolStripItemDisplayStyle.Image
-        Me.cmdCut.Image = CType(ComponentResourceManager.GetObject("cmdCut.Image"), System.Drawing.Image)
+        Me.cmdCut.Image = CType(resources.GetObject("cmdCut.Image"), System.Drawing.Image)
         Me.cmdCut.ImageTransparentColor = System.Drawing.Color.Silver
         Me.cmdCut.Name = "cmdCut"
         Me.cmdCut.Size = New System.Drawing.Size(23, 22)
@@ -80,7 +80,7 @@ Partial Class WYSIWYGEditor
         'cmdPaste
         '
         Me.cmdPaste.DisplayStyle = System.Windows.Forms.ToolStripItemDisplayStyle.Image
-        Me.cmdPaste.Image = CType(ComponentResourceManager.GetObject("cmdPaste.Image"), System.Drawing.Image)
+        Me.cmdPaste.Image = CType(resources.GetObject("cmdPaste.Image"), System.Drawing.Image)
         Me.cmdPaste.ImageTransparentColor = System.Drawing.Color.Silver
         Me.cmdPaste.Name = "cmdPaste"
         Me.cmdPaste.Size = New System.Drawing.Size(23, 22)
@@ -95,7 +95,7 @@ Partial Class WYSIWYGEditor
         'cmdUndo
         '
         Me.cmdUndo.DisplayStyle = System.Windows.Forms.ToolStripItemDisplayStyle.Image
-        Me.cmdUndo.Image = CType(ComponentResourceManager.GetObject("cmdUndo.Image"), System.Drawing.Image)
+        Me.cmdUndo.Image = CType(resources.GetObject("cmdUndo.Image"), System.Drawing.Image)
         Me.cmdUndo.ImageTransparentColor = System.Drawing.Color.Silver
         Me.cmdUndo.Name = "cmdUndo"
         Me.cmdUndo.Size = New System.Drawing.Size(23, 22)
@@ -104,7 +104,7 @@ Partial Class WYSIWYGEditor
         'cmdRedo
         '
         Me.cmdRedo.DisplayStyle = System.Windows.Forms.ToolStripItemDisplayStyle.Image
-        Me.cmdRedo.Image = CType(ComponentResourceManager.GetObject("cmdRedo.Image"), System.Drawing.Image)
+        Me.cmdRedo.Image = CType(resources.GetObject("cmdRedo.Image"), System.Drawing.Image)
         Me.cmdRedo.ImageTransparentColor = System.Drawing.Color.Silver
         Me.cmdRedo.Name = "cmdRedo"
         Me.cmdRedo.Size = New System.Drawing.Size(23, 22)
@@ -118,7 +118,7 @@ Partial Class WYSIWYGEditor
         'cmdBold
         '
         Me.cmdBold.DisplayStyle = System.Windows.Forms.ToolStripItemDisplayStyle.Image
-        Me.cmdBold.Image = CType(ComponentResourceManager.GetObject("cmdBold.Image"), System.Drawing.Image)
+        Me.cmdBold.Image = CType(resources.GetObject("cmdBold.Image"), System.Drawing.Image)
         Me.cmdBold.ImageTransparentColor = System.Drawing.Color.Silver
         Me.cmdBold.Name = "cmdBold"
         Me.cmdBold.Size = New System.Drawing.Size(23, 22)
@@ -127,7 +127,7 @@ Partial Class WYSIWYGEditor
         'cmdItalic
         '
         Me.cmdItalic.DisplayStyle = System.Windows.Forms.ToolStripItemDisplayStyle.Image
-        Me.cmdItalic.Image = CType(ComponentResourceManager.GetObject("cmdItalic.Image"), System.Drawing.Image)
+        Me.cmdItalic.Image = CType(resources.GetObject("cmdItalic.Image"), System.Drawing.Image)
         Me.cmdItalic.ImageTransparentColor = System.Drawing.Color.Silver
         Me.cmdItalic.Name = "cmdItalic"
         Me.cmdItalic.Size = New System.Drawing.Size(23, 22)
@@ -136,7 +136,7 @@ Partial Class WYSIWYGEditor
         'cmdUnderline
         '
         Me.cmdUnderline.DisplayStyle = System.Windows.Forms.ToolStripItemDisplayStyle.Image
-        Me.cmdUnderline.Image = CType(ComponentResourceManager.GetObject("cmdUnderline.Image"), System.Drawing.Image)
+        Me.cmdUnderline.Image = CType(resources.GetObject("cmdUnderline.Image"), System.Drawing.Image)
         Me.cmdUnderline.ImageTransparentColor = System.Drawing.Color.Silver
         Me.cmdUnderline.Name = "cmdUnderline"
         Me.cmdUnderline.Size = New System.Drawing.Size(23, 22)
@@ -150,7 +150,7 @@ Partial Class WYSIWYGEditor
         'cmdNumlist
         '
         Me.cmdNumlist.DisplayStyle = System.Windows.Forms.ToolStripItemDisplayStyle.Image
-        Me.cmdNumlist.Image = CType(ComponentResourceManager.GetObject("cmdNumlist.Image"), System.Drawing.Image)
+        Me.cmdNumlist.Image = CType(resources.GetObject("cmdNumlist.Image"), System.Drawing.Image)
         Me.cmdNumlist.ImageTransparentColor = System.Drawing.Color.Silver
         Me.cmdNumlist.Name = "cmdNumlist"
         Me.cmdNumlist.Size = New System.Drawing.Size(23, 22)
@@ -159,7 +159,7 @@ Partial Class WYSIWYGEditor
         'cmdList
         '
         Me.cmdList.DisplayStyle = System.Windows.Forms.ToolStripItemDisplayStyle.Image
-        Me.cmdList.Image = CType(ComponentResourceManager.GetObject("cmdList.Image"), System.Drawing.Image)
+        Me.cmdList.Image = CType(resources.GetObject("cmdList.Image"), System.Drawing.Image)
         Me.cmdList.ImageTransparentColor = System.Drawing.Color.Silver
         Me.cmdList.Name = "cmdList"
         Me.cmdList.Size = New System.Drawing.Size(23, 22)
@@ -173,7 +173,7 @@ Partial Class WYSIWYGEditor
         'cmdAddImage
         '
         Me.cmdAddImage.DisplayStyle = System.Windows.Forms.ToolStripItemDisplayStyle.Image
-        Me.cmdAddImage.Image = CType(ComponentResourceManager.GetObject("cmdAddImage.Image"), System.Drawing.Image)
+        Me.cmdAddImage.Image = CType(resources.GetObject("cmdAddImage.Image"), System.Drawing.Image)
         Me.cmdAddImage.ImageTransparentColor = System.Drawing.Color.Silver
         Me.cmdAddImage.Name = "cmdAddImage"
         Me.cmdAddImage.Size = New System.Drawing.Size(23, 22)
@@ -182,7 +182,7 @@ Partial Class WYSIWYGEditor
         'cmdAddLink
         '
         Me.cmdAddLink.DisplayStyle = System.Windows.Forms.ToolStripItemDisplayStyle.Image
-        Me.cmdAddLink.Image = CType(ComponentResourceManager.GetObject("cmdAddLink.Image"), System.Drawing.Image)
+        Me.cmdAddLink.Image = CType(resources.GetObject("cmdAddLink.Image"), System.Drawing.Image)
         Me.cmdAddLink.ImageTransparentColor = System.Drawing.Color.Silver
         Me.cmdAddLink.Name = "cmdAddLink"
         Me.cmdAddLink.Size = New System.Drawing.Size(23, 22)
@@ -196,7 +196,7 @@ Partial Class WYSIWYGEditor
         'cmdChangeMode
         '
         Me.cmdChangeMode.DisplayStyle = System.Windows.Forms.ToolStripItemDisplayStyle.Image
-        Me.cmdChangeMode.Image = CType(ComponentResourceManager.GetObject("cmdChangeMode.Image"), System.Drawing.Image)
+        Me.cmdChangeMode.Image = CType(resources.GetObject("cmdChangeMode.Image"), System.Drawing.Image)
         Me.cmdChangeMode.ImageTransparentColor = System.Drawing.Color.Magenta
         Me.cmdChangeMode.Name = "cmdChangeMode"
         Me.cmdChangeMode.Size = New System.Drawing.Size(23, 22)
