@@ -1,13 +1,5 @@
 Option Explicit On
 
-
-Imports System.Windows.Forms
-
-
-Imports System.Security.Permissions
-
-
-
 Public Enum EditMode
     ''' <summary>
     ''' Zero, so an unset EditMode value means raw markup editing.
